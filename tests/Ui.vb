@@ -1,15 +1,23 @@
 Imports System.Collections.Concurrent
+Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
 ''' Runs the tests' window code on one thread with a message loop, as the program does, since the
-''' default form instances belong to the thread that made them.
+''' default form instances belong to the thread that made them. It answers the message boxes (OK)
+''' and save dialogs (the next name in SaveAs, or Cancel) that the code opens, keeping the texts.
 ''' </summary>
 Module Ui
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly SaveAs As New Queue(Of String)
     Private ReadOnly jobs As New BlockingCollection(Of Action)
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     Sub New()
         Dim loopThread As New Thread(Sub()
+                                         Dim answer As New System.Windows.Forms.Timer With {.Interval = 50}
+                                         AddHandler answer.Tick, AddressOf AnswerDialogs
+                                         answer.Start()
                                          For Each job As Action In jobs.GetConsumingEnumerable()
                                              job()
                                          Next
@@ -19,11 +27,34 @@ Module Ui
         loopThread.Start()
     End Sub
 
+    Private Function Field(ByVal owner As Object, ByVal name As String) As Object
+        Return owner.GetType().GetField(name, Hidden).GetValue(owner)
+    End Function
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If open.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(Field(open, "msgbox_text"))
+                open.Controls.OfType(Of Button).First().PerformClick()
+            ElseIf open.GetType().Name = "DialogForm" Then
+                Dim dialog As Object = Field(open, "owner")
+                Dim dialogType As Type = GetType(FileDialog)
+                If SaveAs.Count = 0 Then
+                    CType(dialogType.GetField("cancelButton", Hidden).GetValue(dialog), Button).PerformClick()
+                Else
+                    CType(dialogType.GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = SaveAs.Dequeue()
+                    CType(dialogType.GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
+                End If
+            End If
+        Next
+    End Sub
+
     Sub Run(ByVal job As Action)
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEventSlim
         jobs.Add(Sub()
                      Try
+                         Messages.Clear()
                          job()
                          Application.DoEvents()
                      Catch ex As Exception
@@ -32,6 +63,6 @@ Module Ui
                      done.Set()
                  End Sub)
         done.Wait()
-        If failure IsNot Nothing Then Throw New Exception("on the window thread", failure)
+        If failure IsNot Nothing Then Throw New Exception("on the window thread, after the messages: " & String.Join(" | ", Messages), failure)
     End Sub
 End Module
