@@ -56,7 +56,7 @@ Public Class SEdatout
 
         ''绘制listbox
 
-        sBP = New Bitmap(Application.StartupPath & "\skin\an_bg.gif")
+        sBP = New Bitmap(Path.Combine(Application.StartupPath, "skin", "an_bg.gif"))
         BP = New Bitmap(ListBox1.Width, 24)
         SF.LineAlignment = System.Drawing.StringAlignment.Center
         SF.Alignment = System.Drawing.StringAlignment.Near
@@ -98,9 +98,8 @@ Public Class SEdatout
             Dim n As Integer = ShowData(s)
             ' The file name becomes the list text: "_" turns into " > ", ".dat" is dropped and the
             ' row count is appended in brackets, so "shop_mail.dat" with 120 rows shows as "shop >
-            ' mail [120]". Dir must end with a backslash and match the prefix GetFiles returns, or
-            ' the folder stays in the text.
-            ListBox1.Items.Add(Replace(Replace(Replace(s, Dir, ""), ".dat", ""), "_", " > ") & " [" & n & "]")
+            ' mail [120]". Only the file name is kept, whatever separator GetFiles puts before it.
+            ListBox1.Items.Add(Replace(Replace(Path.GetFileName(s), ".dat", ""), "_", " > ") & " [" & n & "]")
         Next
         ' Selecting the first item keeps SelectedItem set for the export button whenever the list
         ' has items.

@@ -2,6 +2,7 @@
 ' the classes of System.Data.OleDb and System.Data.Odbc that the program uses, with only the
 ' members it calls, and hands them on to SQLite through Mono.Data.Sqlite: the file named by
 ' "Data Source=" or "DBQ=" opens as a SQLite database and the program's SQL runs on it unchanged.
+' A connection whose Extended Properties name Excel opens no file: its statements go to Excel.vb.
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
@@ -10,8 +11,11 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
         Public Property ConnectionString As String
         Friend Sqlite As SqliteConnection
+        Friend Excel As Boolean
 
         Public Sub Open()
+            Excel = Regex.IsMatch(ConnectionString, "Extended Properties=""?Excel", RegexOptions.IgnoreCase)
+            If Excel Then Return
             Dim file As String = Regex.Match(ConnectionString, "(Data Source|DBQ)=([^;]*)", RegexOptions.IgnoreCase).Groups(2).Value
             Sqlite = New SqliteConnection("Data Source=" & file.Replace("\", "/") & ";FailIfMissing=True")
             Sqlite.Open()
@@ -68,6 +72,7 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Function ExecuteNonQuery() As Integer
+            If conn.Excel Then Return ExcelDriver.Execute(CommandText)
             Return Sqlite.ExecuteNonQuery()
         End Function
 

@@ -13,7 +13,6 @@ Public Class MainWindowTests
                    Assert.Equal({"北京", "上海", "广州", "深圳"}, main.ComboBox1.Items.Cast(Of String))
                    Assert.Equal("北京", main.ComboBox1.SelectedItem)
                    Assert.False(main.ToolStripProgressBar1.Visible)
-                   main.Hide()
                End Sub)
     End Sub
 End Class

@@ -12,7 +12,6 @@ Public Class StartTests
                    main.Show()
                    Assert.True(main.Visible)
                    Assert.Equal("Search Email", main.Text)
-                   main.Hide()
                End Sub)
     End Sub
 End Class

@@ -2,10 +2,13 @@ Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Threading
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs the tests' window code on one thread with a message loop, as the program does, since the
 ''' default form instances belong to the thread that made them. It answers the message boxes (OK)
-''' and save dialogs (the next name in SaveAs, or Cancel) that the code opens, keeping the texts.
+''' and save dialogs (the next name in SaveAs, or Cancel) that the code opens, keeping the texts,
+''' and closes the windows that a test leaves open.
 ''' </summary>
 Module Ui
     Public ReadOnly Messages As New List(Of String)
@@ -60,6 +63,9 @@ Module Ui
                      Catch ex As Exception
                          failure = ex
                      End Try
+                     For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                         open.Close()
+                     Next
                      done.Set()
                  End Sub)
         done.Wait()
