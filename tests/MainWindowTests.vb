@@ -1,6 +1,6 @@
 Public Class MainWindowTests
     <Fact>
-    Public Sub ShowsTheIndustryTreeAndTheCitiesInPidOrder()
+    Public Sub ShowsTheIndustryTreeAndTheCitiesInPidOrderOpensExportAndAboutAndClosesTheProgram()
         Ui.Run(Sub()
                    Dim main = Global.SearchEmail.My.MyProject.Forms.SEform
                    main.Show()
@@ -13,6 +13,17 @@ Public Class MainWindowTests
                    Assert.Equal({"北京", "上海", "广州", "深圳"}, main.ComboBox1.Items.Cast(Of String))
                    Assert.Equal("北京", main.ComboBox1.SelectedItem)
                    Assert.False(main.ToolStripProgressBar1.Visible)
+                   main.out_m.PerformClick()
+                   main.about_m.PerformClick()
+                   Dim open = Application.OpenForms.Cast(Of Form).Select(Function(f) f.Text).ToList()
+                   Assert.Contains("整理导出", open)
+                   Assert.Contains("关于软件", open)
+                   ' The login window, only hidden after log in, is the main form: closing this one closes it.
+                   Dim login = Global.SearchEmail.My.MyProject.Forms.SElogin
+                   login.Show()
+                   login.Hide()
+                   main.Close()
+                   Assert.True(login.IsDisposed)
                End Sub)
     End Sub
 End Class
