@@ -20,10 +20,12 @@ Public Class MainWindowTests
                    Assert.Contains("关于软件", open)
                    ' The login window, only hidden after log in, is the main form: closing this one closes it.
                    Dim login = Global.SearchEmail.My.MyProject.Forms.SElogin
+                   Dim loginClosed = False
+                   AddHandler login.FormClosed, Sub() loginClosed = True
                    login.Show()
                    login.Hide()
                    main.Close()
-                   Assert.True(login.IsDisposed)
+                   Assert.True(loginClosed)
                End Sub)
     End Sub
 End Class
