@@ -5,7 +5,7 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs the tests' window code on one thread with a message loop, as the program does, since the
+''' Runs the tests' window code on one thread, as the program runs its windows, since the
 ''' default form instances belong to the thread that made them. It answers the message boxes (OK)
 ''' and save dialogs (the next name in SaveAs, or Cancel) that the code opens, keeping the texts,
 ''' and closes the windows that a test leaves open.
