@@ -65,7 +65,7 @@ Public Class LoginTests
         Dim opened = Path.Combine(opener, "opened")
         Directory.CreateDirectory(opener)
         File.Delete(opened)
-        File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > " & opened & vbLf)
+        File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > " & opened & ".new && mv " & opened & ".new " & opened & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(opener, "xdg-open")).WaitForExit()
         Dim stubs = Path.GetFullPath(Path.Combine(Application.StartupPath, "..", "..", "..", "..", "stubs"))
         Environment.SetEnvironmentVariable("PATH", stubs & ":" & opener & ":" & Environment.GetEnvironmentVariable("PATH"))
