@@ -75,9 +75,9 @@ Public Class SEdatout
     Private Sub ListBox1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ListBox1.DrawItem
         ' DrawItem can fire with index -1 when the list is empty.
         If e.Index < 0 Then Exit Sub
-        ' Any state other than None, such as selected or focused, gets the skin background and
-        ' green text.
-        If e.State <> Windows.Forms.DrawItemState.None Then
+        ' A selected row gets the skin background and green text; other flags, such as
+        ' NoAccelerator or NoFocusRect, leave a row unselected.
+        If (e.State And Windows.Forms.DrawItemState.Selected) = Windows.Forms.DrawItemState.Selected Then
             e.Graphics.DrawImage(BP, New Rectangle(e.Bounds.Left, e.Bounds.Top, e.Bounds.Width, e.Bounds.Height), New Rectangle(0, 0, BP.Width, BP.Height), GraphicsUnit.Pixel)
             e.Graphics.DrawString(ListBox1.Items(e.Index), New Font("宋体", 9, FontStyle.Regular, GraphicsUnit.Point), System.Drawing.Brushes.Green, New Rectangle(e.Bounds.Left + 5, e.Bounds.Top + 1, e.Bounds.Width, e.Bounds.Height), SF)
         Else
@@ -93,7 +93,7 @@ Public Class SEdatout
 #End Region
     Public Sub SearchDirectory(ByVal Dir As String)
         Dim ss As String = ""
-        Dim arrFiles() As String = System.IO.Directory.GetFiles(Dir)
+        Dim arrFiles() As String = System.IO.Directory.GetFiles(Dir, "*.dat")
         For Each s As String In arrFiles
             Dim n As Integer = ShowData(s)
             ' The file name becomes the list text: "_" turns into " > ", ".dat" is dropped and the

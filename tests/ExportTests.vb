@@ -40,14 +40,32 @@ Public Class ExportTests
         Return CType(window.Controls("ListBox1"), ListBox)
     End Function
 
+    ' Draws one row of the list as Windows Forms does and tells whether it came out in the
+    ' selection's green.
+    Private Function DrawnGreen(ByVal list As ListBox, ByVal index As Integer, ByVal state As DrawItemState) As Boolean
+        Using row As New Bitmap(list.Width, list.ItemHeight), g As Graphics = Graphics.FromImage(row)
+            g.Clear(Color.White)
+            GetType(ListBox).GetMethod("OnDrawItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New DrawItemEventArgs(g, list.Font, New Rectangle(0, 0, row.Width, row.Height), index, state)})
+            Return Enumerable.Range(0, row.Width).Any(Function(x) Enumerable.Range(0, row.Height).Any(Function(y) row.GetPixel(x, y).G > row.GetPixel(x, y).R + 40))
+        End Using
+    End Function
+
     <Fact>
-    Public Sub ListsEachCollectionWithItsCount()
+    Public Sub ListsEachCollectionWithItsCountAndHighlightsOnlyTheSelectedRow()
         Collection("IT_Beijing.dat", "a@it.example", "b@it.example")
         Collection("Shop_Shanghai.dat", "c@shop.example", "d@shop.example", "e@shop.example")
+        ' The Excel export's data source workbook, kept in the same folder.
+        Dim workbook As New HSSFWorkbook()
+        workbook.CreateSheet()
+        Using output = File.Create(Path.Combine(userFolder, "tempuser.xls"))
+            workbook.Write(output)
+        End Using
         Ui.Run(Sub()
                    Dim window = ExportWindow()
                    Assert.Equal({"IT > Beijing [2]", "Shop > Shanghai [3]"}, List(window).Items.Cast(Of String).OrderBy(Function(t) t))
                    Assert.Equal(0, List(window).SelectedIndex)
+                   Assert.True(DrawnGreen(List(window), 0, DrawItemState.Selected Or DrawItemState.Focus))
+                   Assert.False(DrawnGreen(List(window), 1, DrawItemState.NoAccelerator Or DrawItemState.NoFocusRect))
                End Sub)
     End Sub
 
