@@ -18,7 +18,9 @@ Public Class TreeView_Class : Inherits TreeView
     Public Sub LoadTreeData(ByVal DataBase As String)
         SEform.ToolStripProgressBar1.Visible = True
         GetDataSet(DataBase)
-        AddTree(0, Nothing)
+        AddTreeIng = 0
+        ' A failed load, already shown, leaves no rows, and the tree stays empty.
+        If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then AddTree(0, Nothing)
         ' Both loaders fill the same DataSet table, so its rows are cleared here to keep them from
         ' mixing with the next load.
         ds.Clear()
@@ -28,7 +30,8 @@ Public Class TreeView_Class : Inherits TreeView
     '加载行业分类
     Public Sub LoadComBox(ByVal DataBase As String)
         GetDataSet_city(DataBase)
-        AddComBox()
+        ' As for the tree, a failed load leaves no rows and the list stays empty.
+        If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then AddComBox()
     End Sub
   
     Public Sub New()

@@ -28,4 +28,22 @@ Public Class MainWindowTests
                    Assert.True(loginClosed)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub WithoutItsDatabaseShowsTheErrorsAndEmptyLists()
+        Dim database = IO.Path.Combine(Application.StartupPath, "mdb", "data.mdb")
+        IO.File.Move(database, database & ".away")
+        Try
+            Ui.Run(Sub()
+                       Dim main = Global.SearchEmail.My.MyProject.Forms.SEform
+                       main.Show()
+                       Assert.Equal(2, Ui.Messages.Count)
+                       Assert.Empty(main.left_list.Nodes)
+                       Assert.Empty(main.ComboBox1.Items)
+                       Assert.False(main.ToolStripProgressBar1.Visible)
+                   End Sub)
+        Finally
+            IO.File.Move(database & ".away", database)
+        End Try
+    End Sub
 End Class

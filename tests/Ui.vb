@@ -8,18 +8,21 @@ Imports System.Threading
 ''' Runs the tests' window code on one thread, as the program runs its windows, since the
 ''' default form instances belong to the thread that made them. It answers the message boxes (OK)
 ''' and save dialogs (the next name in SaveAs, or Cancel) that the code opens, keeping the texts,
-''' and closes the windows that a test leaves open.
+''' and closes the windows that a test leaves open. An exception in the windows' event code, which
+''' Mono hands to Application.ThreadException and goes on, fails the test.
 ''' </summary>
 Module Ui
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly SaveAs As New Queue(Of String)
     Private ReadOnly jobs As New BlockingCollection(Of Action)
+    Private crash As Exception
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     Sub New()
         Dim loopThread As New Thread(Sub()
                                          Dim answer As New System.Windows.Forms.Timer With {.Interval = 50}
                                          AddHandler answer.Tick, AddressOf AnswerDialogs
+                                         AddHandler Application.ThreadException, Sub(sender, e) crash = e.Exception
                                          answer.Start()
                                          For Each job As Action In jobs.GetConsumingEnumerable()
                                              job()
@@ -58,11 +61,13 @@ Module Ui
         jobs.Add(Sub()
                      Try
                          Messages.Clear()
+                         crash = Nothing
                          job()
                          Application.DoEvents()
                      Catch ex As Exception
                          failure = ex
                      End Try
+                     If failure Is Nothing Then failure = crash
                      For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
                          open.Close()
                      Next
