@@ -10,6 +10,7 @@ Public Class SEdatout
     Dim BP As Bitmap
     Dim SF As New StringFormat
     Dim sBP As Bitmap
+    Dim ItemFont As New Font("宋体", 9, FontStyle.Regular, GraphicsUnit.Point)
 
 #Region " Windows 窗体设计器生成的代码 "
 
@@ -79,9 +80,9 @@ Public Class SEdatout
         ' NoAccelerator or NoFocusRect, leave a row unselected.
         If (e.State And Windows.Forms.DrawItemState.Selected) = Windows.Forms.DrawItemState.Selected Then
             e.Graphics.DrawImage(BP, New Rectangle(e.Bounds.Left, e.Bounds.Top, e.Bounds.Width, e.Bounds.Height), New Rectangle(0, 0, BP.Width, BP.Height), GraphicsUnit.Pixel)
-            e.Graphics.DrawString(ListBox1.Items(e.Index), New Font("宋体", 9, FontStyle.Regular, GraphicsUnit.Point), System.Drawing.Brushes.Green, New Rectangle(e.Bounds.Left + 5, e.Bounds.Top + 1, e.Bounds.Width, e.Bounds.Height), SF)
+            e.Graphics.DrawString(ListBox1.Items(e.Index), ItemFont, System.Drawing.Brushes.Green, New Rectangle(e.Bounds.Left + 5, e.Bounds.Top + 1, e.Bounds.Width, e.Bounds.Height), SF)
         Else
-            e.Graphics.DrawString(ListBox1.Items(e.Index), New Font("宋体", 9, FontStyle.Regular, GraphicsUnit.Point), System.Drawing.Brushes.Black, New Rectangle(e.Bounds.Left + 5, e.Bounds.Top + 1, e.Bounds.Width, e.Bounds.Height), SF)
+            e.Graphics.DrawString(ListBox1.Items(e.Index), ItemFont, System.Drawing.Brushes.Black, New Rectangle(e.Bounds.Left + 5, e.Bounds.Top + 1, e.Bounds.Width, e.Bounds.Height), SF)
         End If
     End Sub
 
@@ -122,17 +123,20 @@ Public Class SEdatout
         myOdbcDataAdapter.SelectCommand = myCommand
 
         Dim myDataSet As New DataSet
-        myOdbcDataAdapter.Fill(myDataSet, "title")
         Dim n As Object
-        If myDataSet.Tables("title").Rows.Count > 0 Then
-            n = myDataSet.Tables("title").Rows.Count
-        Else
-            n = 0
-        End If
-        myDataSet.Dispose()
-        myOdbcDataAdapter.Dispose()
-        myCommand.Dispose()
-        ODBCConn.Dispose()
+        Try
+            myOdbcDataAdapter.Fill(myDataSet, "title")
+            If myDataSet.Tables("title").Rows.Count > 0 Then
+                n = myDataSet.Tables("title").Rows.Count
+            Else
+                n = 0
+            End If
+        Finally
+            myDataSet.Dispose()
+            myOdbcDataAdapter.Dispose()
+            myCommand.Dispose()
+            ODBCConn.Dispose()
+        End Try
         Return n
     End Function
 
