@@ -4,8 +4,8 @@ Imports System.Runtime.InteropServices
 Imports System.Data.OleDb
 
 Public Class TreeView_Class : Inherits TreeView
-    Public Shared AddTreeIng As Int64 '当前正在添加的行
-    Public Shared AddTreeZs As Int64 '总行数
+    Public Shared TreeRowsAdded As Int64 '当前正在添加的行
+    Public Shared TreeRowsTotal As Int64 '总行数
     Friend StrArg As String, RetVal As Boolean
     Private ds As DataSet
  
@@ -18,7 +18,7 @@ Public Class TreeView_Class : Inherits TreeView
     Public Sub LoadTreeData(ByVal DataBase As String)
         SEform.ToolStripProgressBar1.Visible = True
         GetDataSet(DataBase)
-        AddTreeIng = 0
+        TreeRowsAdded = 0
         ' A failed load, already shown, leaves no rows, and the tree stays empty.
         If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then AddTree(0, Nothing)
         ' Both loaders fill the same DataSet table, so its rows are cleared here to keep them from
@@ -40,7 +40,6 @@ Public Class TreeView_Class : Inherits TreeView
 
     '连接数据库，初始化表，列出所有数据
     Public Sub GetDataSet(ByVal DataBase As String)
-        Dim str As String
         Try
             conn = New OleDbConnection()
             conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DataBase & ";Persist Security Info=False"
@@ -56,8 +55,7 @@ Public Class TreeView_Class : Inherits TreeView
             da.UpdateCommand = cb.GetUpdateCommand
             da.Fill(ds)
         Catch ex As Exception
-            str = ex.Message
-            MsgBox(str, , )
+            MsgBox(ex.Message)
         Finally
             ' This closes the connection even when the load fails. Filled rows stay in ds after
             ' closing.
@@ -67,7 +65,6 @@ Public Class TreeView_Class : Inherits TreeView
 
     '连接数据库，初始化表，列出所有数据
     Public Sub GetDataSet_city(ByVal DataBase As String)
-        Dim str As String
         Try
             conn = New OleDbConnection()
             conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DataBase & ";Persist Security Info=False"
@@ -83,28 +80,26 @@ Public Class TreeView_Class : Inherits TreeView
             da.UpdateCommand = cb.GetUpdateCommand
             da.Fill(ds)
         Catch ex As Exception
-            str = ex.Message
-            MsgBox(str, , )
+            MsgBox(ex.Message)
         Finally
             conn.Close()
         End Try
     End Sub
 
     Private Sub AddTree(ByVal ParentID As Integer, ByVal pNode As TreeNode)
-        Dim dv As New DataView()
-        dv = New DataView(ds.Tables(0))
-        AddTreeZs = dv.Count()
+        Dim dv As New DataView(ds.Tables(0))
+        TreeRowsTotal = dv.Count()
         Dim children As TreeNode
         Dim row As DataRowView
         ' This sets the progress from the rows added so far out of the total, and only while the
         ' share is below 100. For example, 30 of 120 rows gives 25.
-        If (AddTreeIng / AddTreeZs * 100) < 100 Then
-            SEform.ToolStripProgressBar1.Value = CInt(AddTreeIng / AddTreeZs * 100)
+        If (TreeRowsAdded / TreeRowsTotal * 100) < 100 Then
+            SEform.ToolStripProgressBar1.Value = CInt(TreeRowsAdded / TreeRowsTotal * 100)
         End If
         dv.Sort = "id"
         ' Children are the rows whose types equals the parent's id. The roots use types=0, and
         ' each child recurses with its own id as the next parent.
-        dv.RowFilter = ("types=" & ParentID.ToString & "")
+        dv.RowFilter = "types=" & ParentID.ToString
         For Each row In dv
             If (pNode Is Nothing) Then
                 children = SEform.left_list.Nodes.Add(row("title").ToString)
@@ -113,13 +108,12 @@ Public Class TreeView_Class : Inherits TreeView
                 children = pNode.Nodes.Add(row("title").ToString)
                 AddTree(Integer.Parse(row("id").ToString), children)
             End If
-            AddTreeIng += 1
+            TreeRowsAdded += 1
         Next
     End Sub
     '把标题加到combox中
     Private Sub AddComBox()
-        Dim dv As New DataView()
-        dv = New DataView(ds.Tables(0))
+        Dim dv As New DataView(ds.Tables(0))
         ' The list order follows this ascending pid sort, not the descending order of the query.
         dv.Sort = "pid"
         Dim row As DataRowView
