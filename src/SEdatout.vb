@@ -58,16 +58,15 @@ Public Class SEdatout
         ''绘制listbox
 
         sBP = New Bitmap(Path.Combine(Application.StartupPath, "skin", "an_bg.gif"))
-        BP = New Bitmap(ListBox1.Width, 24)
+        BP = New Bitmap(ListBox1.Width, ListBox1.ItemHeight)
         SF.LineAlignment = System.Drawing.StringAlignment.Center
         SF.Alignment = System.Drawing.StringAlignment.Near
         Using g As Graphics = Graphics.FromImage(BP)
-            ' The row bitmap is cut from the top fifth of the skin image: 5-pixel left and right
-            ' caps, and a 5-pixel column stretched across the middle. Its height of 24 matches
-            ' ItemHeight.
-            g.DrawImage(sBP, New Rectangle(0, 0, 5, 24), New Rectangle(0, 0, 5, sBP.Height / 5), GraphicsUnit.Pixel)
-            g.DrawImage(sBP, New Rectangle(BP.Width - 5, 0, 5, 24), New Rectangle(sBP.Width - 5, 0, 5, sBP.Height / 5), GraphicsUnit.Pixel)
-            g.DrawImage(sBP, New Rectangle(5, 0, BP.Width - 10, 24), New Rectangle(5, 0, 5, sBP.Height / 5), GraphicsUnit.Pixel)
+            ' The row bitmap, as tall as a row, is cut from the top fifth of the skin image: 5-pixel
+            ' left and right caps, and a 5-pixel column stretched across the middle.
+            g.DrawImage(sBP, New Rectangle(0, 0, 5, BP.Height), New Rectangle(0, 0, 5, sBP.Height / 5), GraphicsUnit.Pixel)
+            g.DrawImage(sBP, New Rectangle(BP.Width - 5, 0, 5, BP.Height), New Rectangle(sBP.Width - 5, 0, 5, sBP.Height / 5), GraphicsUnit.Pixel)
+            g.DrawImage(sBP, New Rectangle(5, 0, BP.Width - 10, BP.Height), New Rectangle(5, 0, 5, sBP.Height / 5), GraphicsUnit.Pixel)
         End Using
         SearchDirectory(Application.StartupPath & "\mdb\user\")
 
@@ -79,7 +78,7 @@ Public Class SEdatout
         ' A selected row gets the skin background and green text; other flags, such as
         ' NoAccelerator or NoFocusRect, leave a row unselected.
         If (e.State And Windows.Forms.DrawItemState.Selected) = Windows.Forms.DrawItemState.Selected Then
-            e.Graphics.DrawImage(BP, New Rectangle(e.Bounds.Left, e.Bounds.Top, e.Bounds.Width, e.Bounds.Height), New Rectangle(0, 0, BP.Width, BP.Height), GraphicsUnit.Pixel)
+            e.Graphics.DrawImage(BP, e.Bounds, New Rectangle(0, 0, BP.Width, BP.Height), GraphicsUnit.Pixel)
             e.Graphics.DrawString(ListBox1.Items(e.Index), ItemFont, System.Drawing.Brushes.Green, New Rectangle(e.Bounds.Left + 5, e.Bounds.Top + 1, e.Bounds.Width, e.Bounds.Height), SF)
         Else
             e.Graphics.DrawString(ListBox1.Items(e.Index), ItemFont, System.Drawing.Brushes.Black, New Rectangle(e.Bounds.Left + 5, e.Bounds.Top + 1, e.Bounds.Width, e.Bounds.Height), SF)
@@ -93,7 +92,6 @@ Public Class SEdatout
 
 #End Region
     Public Sub SearchDirectory(ByVal Dir As String)
-        Dim ss As String = ""
         Dim arrFiles() As String = System.IO.Directory.GetFiles(Dir, "*.dat")
         For Each s As String In arrFiles
             Dim n As Integer = ShowData(s)
@@ -166,8 +164,7 @@ Public Class SEdatout
                 Me.Cursor = Cursors.WaitCursor
                 Dim MyFile As New System.IO.FileStream(selFile, IO.FileMode.Create)
                 Dim TempWrite As New IO.StreamWriter(MyFile)
-                Dim dataview1 As New DataView
-                dataview1 = New DataView(myDataSet.Tables(0))
+                Dim dataview1 As New DataView(myDataSet.Tables(0))
                 Dim row As DataRowView
                 For Each row In dataview1
                     ' Only the title column is written, one row per line.
@@ -213,10 +210,7 @@ Public Class SEdatout
         Dim DefRound As Integer
         Dim OleDbCon As New System.Data.OleDb.OleDbConnection
         Dim OleDBCmd As New System.Data.OleDb.OleDbCommand
-        Dim dt As New DataTable
-        Dim Value As New Object
-        dt = Table
-        If dt.Rows.Count = 0 Then
+        If Table.Rows.Count = 0 Then
             System.Windows.Forms.MessageBox.Show("未取得數據，無法導出", "導出錯誤", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -232,20 +226,18 @@ Public Class SEdatout
         Save.FileName = "d:\" & def1
         Dim dialogStatus As DialogResult = Save.ShowDialog()
         Dim FileName As String
-        Dim SaveFile As String
         If dialogStatus = DialogResult.OK Then
             FileName = Save.FileName
         End If
         ' FileName is never assigned when the dialog is cancelled, and Visual Basic compares
         ' Nothing as equal to "", so this exits.
         If FileName = "" Then Exit Sub
-        SaveFile = FileName
         ' Any existing file at the chosen path is deleted before the export starts.
         If Dir(FileName) <> "" Then Kill(FileName)
         ' Lets pending window messages run, so the closed dialog is repainted before the export
         ' blocks the UI.
         Application.DoEvents()
-        Save.FileName = SaveFile
+        Save.FileName = FileName
         Try
             Cursor.Current = Cursors.WaitCursor
             OleDbCon.ConnectionString = _
@@ -260,33 +252,33 @@ Public Class SEdatout
             Dim Create_Title_SQL As String = "CREATE TABLE " & TestName & " ("
             ' Every column is created as text, whatever its source type. The last column closes
             ' the parenthesis instead of adding a comma.
-            For i As Integer = 0 To dt.Columns.Count - 1
-                If i <> dt.Columns.Count - 1 Then
-                    Create_Title_SQL = Create_Title_SQL & ChangeChar(dt.Columns(i).Caption) & " text,"
+            For i As Integer = 0 To Table.Columns.Count - 1
+                If i <> Table.Columns.Count - 1 Then
+                    Create_Title_SQL = Create_Title_SQL & ChangeChar(Table.Columns(i).Caption) & " text,"
                 Else
-                    Create_Title_SQL = Create_Title_SQL & ChangeChar(dt.Columns(i).Caption) & " text)"
+                    Create_Title_SQL = Create_Title_SQL & ChangeChar(Table.Columns(i).Caption) & " text)"
                 End If
             Next
             OleDBCmd.CommandText = Create_Title_SQL
             OleDBCmd.ExecuteNonQuery()
             Dim Insert_SQL As String
-            For i As Integer = 0 To dt.Rows.Count - 1
+            For i As Integer = 0 To Table.Rows.Count - 1
                 Insert_SQL = "INSERT INTO " & TestName & " VALUES('"
                 ' Progress counts cells, rows times columns. With 4 rows and 3 columns RCount is
                 ' 12, and the sixth cell gives 50.
-                Dim RCount As Integer = dt.Rows.Count * dt.Columns.Count
-                For j As Integer = 0 To dt.Columns.Count - 1
-                    If j <> dt.Columns.Count - 1 Then
-                        Insert_SQL = Insert_SQL & ChangeChar(dt.Rows(i)(j)) & "','"
+                Dim RCount As Integer = Table.Rows.Count * Table.Columns.Count
+                For j As Integer = 0 To Table.Columns.Count - 1
+                    If j <> Table.Columns.Count - 1 Then
+                        Insert_SQL = Insert_SQL & ChangeChar(Table.Rows(i)(j)) & "','"
                     Else
-                        Insert_SQL = Insert_SQL & ChangeChar(dt.Rows(i)(j)) & "')"
+                        Insert_SQL = Insert_SQL & ChangeChar(Table.Rows(i)(j)) & "')"
                     End If
-                    DefRound = (DefRound + 1)
+                    DefRound += 1
                     Dim PER As Integer = CInt((DefRound / RCount) * 100)
                     ' DefRound never exceeds RCount, so PER peaks at 100. The check keeps
                     ' ProgressBar1.Value inside its 0 to 100 range.
-                    If Int(PER) <= 100 Then
-                        ProgressBar1.Value = Int(PER)
+                    If PER <= 100 Then
+                        ProgressBar1.Value = PER
                     End If
                 Next
                 OleDBCmd.CommandText = Insert_SQL
