@@ -94,7 +94,7 @@ Public Class SEdatout
     Public Sub SearchDirectory(ByVal Dir As String)
         Dim arrFiles() As String = System.IO.Directory.GetFiles(Dir, "*.dat")
         For Each s As String In arrFiles
-            Dim n As Integer = ShowData(s)
+            Dim n As Integer = CountRows(s)
             ' The file name becomes the list text: "_" turns into " > ", ".dat" is dropped and the
             ' row count is appended in brackets, so "shop_mail.dat" with 120 rows shows as "shop >
             ' mail [120]". Only the file name is kept, whatever separator GetFiles puts before it.
@@ -108,7 +108,7 @@ Public Class SEdatout
     ''' Counts the rows in lq_email by loading them all, giving 0 for an empty table. It is declared
     ''' without a type, so it returns Object.
     ''' </summary>
-    Public Function ShowData(ByVal mdb As String)
+    Public Function CountRows(ByVal mdb As String)
         Dim ODBCConn As New Odbc.OdbcConnection
         ODBCConn.ConnectionString = "PROVIDER=MSDASQL;DRIVER={Microsoft Access Driver (*.MDB)};DBQ=" & mdb & ";UID=;PWD=;"
         ODBCConn.Open()
