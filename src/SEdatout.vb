@@ -237,7 +237,6 @@ Public Class SEdatout
         ' Lets pending window messages run, so the closed dialog is repainted before the export
         ' blocks the UI.
         Application.DoEvents()
-        Save.FileName = FileName
         Try
             Cursor.Current = Cursors.WaitCursor
             OleDbCon.ConnectionString = _
